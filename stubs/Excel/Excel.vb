@@ -23,7 +23,7 @@ Namespace Microsoft.Office.Interop.Excel
                         Next column
                         sheet.Rows.Add(row)
                     End While
-                    book.Worksheets.Sheets(reader.Name) = sheet
+                    book.Worksheets.ByName(reader.Name) = sheet
                 Loop While reader.NextResult()
             End Using
             Return book
@@ -38,10 +38,10 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Sheets
-        Friend ReadOnly Sheets As New Dictionary(Of String, Worksheet)
+        Friend ReadOnly ByName As New Dictionary(Of String, Worksheet)
 
         Public Function Item(ByVal name As String) As Worksheet
-            Return Sheets(name)
+            Return ByName(name)
         End Function
     End Class
 
