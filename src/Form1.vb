@@ -33,6 +33,7 @@ Public Class Form1
 
 
             ' The first empty cell in column A ends the list. Setting i to 257 ends the scan.
+            rs = 256
             For i = 1 To 256
                 If excelWorksheet.Cells(i, 1).value Is Nothing Then
                     rs = i - 1

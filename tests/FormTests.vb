@@ -12,14 +12,14 @@ Public Class FormTests
         timer.Start()
     End Sub
 
-    ''' <summary>Form1 shown, with tests/parts.xls imported through "Импорт *.xls" and its file name box.</summary>
-    Private Function Imported() As Form1
+    ''' <summary>Form1 shown, with a file of tests/ imported through "Импорт *.xls" and its file name box.</summary>
+    Private Function Imported(Optional ByVal file As String = "parts.xls") As Form1
         Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
         Dim form As New Form1
         form.Show()
         Answer(Sub(dialog)
                    dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text =
-                       Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "parts.xls")
+                       Path.Combine(AppDomain.CurrentDomain.BaseDirectory, file)
                    dialog.AcceptButton.PerformClick()
                End Sub)
         form.Button1.PerformClick()
@@ -57,6 +57,10 @@ Public Class FormTests
             Assert.Equal({"Труба|1095|3|Раскос", "Труба|1995|3|Ригель", "Труба|2895|3|Стойка", "Уголок|2995|2|Перемычка", "Уголок|3995|1|Полка"},
                          rows.OrderBy(Function(row) row))
             Assert.True(form.Button2.Enabled)
+        End Using
+        ' A list that fills all 256 rows that the import reads comes in whole.
+        Using form = Imported("long.xls")
+            Assert.Equal(256, form.DGV.Rows.Cast(Of DataGridViewRow).Count(Function(row) Not row.IsNewRow))
         End Using
     End Sub
 
