@@ -82,7 +82,7 @@ Public Class Form1
             names(j) = name
 
 
-            While name = CStr(DGV.Rows(i).Cells(0).Value)
+            While i < rs - 1 AndAlso name = CStr(DGV.Rows(i).Cells(0).Value)
                 t1 = t1 + Val(CStr(DGV.Rows(i).Cells(2).Value))
                 ' Each row expands into as many entries as its quantity.
                 For k = 1 To Val(CStr(DGV.Rows(i).Cells(2).Value))
@@ -103,7 +103,8 @@ Public Class Form1
             End While
             total = total + t1
             t1 = 0
-            j = j + 1
+            ' A name with no parts makes no group.
+            If n > ind(j) Then j = j + 1
             ind(j) = n
         End While
 
@@ -135,7 +136,7 @@ Public Class Form1
 
                 temp = 0
                 sum = 0
-                ' temp1 is refilled every trial. A placed part is marked by setting it to 0.
+                ' temp1 is refilled every trial. A placed part is marked by setting it to -1.
                 For i = ind(s) To ind(s + 1) - 1
                     temp1(i - ind(s)) = len(i)
                     sum = sum + 1
@@ -150,13 +151,13 @@ Public Class Form1
                 ' counts the parts still to place.
                 While v > 0
                     part = Int(Rnd() * sum)
-                    While temp1(part) <> 0
+                    While temp1(part) <> -1
                         For i = 0 To temp
                             If ls(i) >= temp1(part) + k Then
                                 ls(i) = ls(i) - temp1(part) - k
                                 len2(i, sq(i)) = part
                                 sq(i) = sq(i) + 1
-                                temp1(part) = 0
+                                temp1(part) = -1
                                 v = v - 1
                                 ' Setting i past temp leaves the For loop so the part goes on only
                                 ' one bar.
@@ -164,7 +165,7 @@ Public Class Form1
                             End If
                         Next i
 
-                        If temp1(part) > 0 Then
+                        If temp1(part) <> -1 Then
                             temp = temp + 1
                             ls(temp) = x
                             sq(temp) = 0

@@ -85,6 +85,21 @@ Public Class FormTests
                           "",
                           " Расчет завершен"}, form.TextBox5.Lines.Select(Function(line) line.Replace(vbTab, " | ")))
             Assert.True(form.Button2.Enabled)
+            ' A part of length 0 and a row with no name are cut like any other; a name with no parts gets no plan.
+            form.DGV.Rows.Add("Балка", "1000", "0", "Нет")
+            form.DGV.Rows.Add("Швеллер", "", "2", "Пустая")
+            form.DGV.Rows.Add(Nothing, "1000", "1", "Рама")
+            form.Button2.PerformClick()
+            Assert.DoesNotContain("Балка", form.TextBox5.Text)
+            Assert.Equal({" Результат:Швеллер отходы:99.833, кол-во заготовок:1, деталей:2",
+                          " деталь:1 | , остаток:5990 |    Пуст |    Пуст",
+                          "         |            |  L=0 |  L=0",
+                          "",
+                          " Результат: отходы:83.250, кол-во заготовок:1, деталей:1",
+                          " деталь:1 | , остаток:4995 |    Рама",
+                          "         |            |  L=1000",
+                          "",
+                          " Расчет завершен"}, form.TextBox5.Lines.Skip(15).Select(Function(line) line.Replace(vbTab, " | ")))
         End Using
     End Sub
 
