@@ -93,6 +93,7 @@ Public Class Form1
                     ' calculation.
                     If len(n) + Val(TextBox2.Text) >= Val(TextBox1.Text) Then
                         MsgBox("Длина больше заданной " + name + " L=" + len(n).ToString + "+" + TextBox2.Text + ">" + TextBox1.Text)
+                        ProgressBar1.Visible = False
                         Exit Sub
                     End If
                     n = n + 1
