@@ -7,7 +7,7 @@ Public Class Form1
     ''' len and nick hold one entry per physical part, grouped by name. Group j runs from ind(j) to
     ''' ind(j+1) - 1.
     ''' </summary>
-    Dim len(32767), ind(2047) As Integer, names(32767), nick(32767) As String, i, j, cs, rs As Integer
+    Dim len(32767), ind(2047) As Integer, names(32767), nick(32767) As String, i, j, rs As Integer
     
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
