@@ -143,7 +143,6 @@ Public Class Form1
                     sum = sum + 1
                 Next i
 
-                temp = 0
                 part = Int(Rnd() * sum)
                 ls(0) = x 'length of cut-off
                 v = sum
